@@ -58,6 +58,12 @@ Public Class frm_ExOLDataFiles
             ' set variables
             IniFileName = HOMEPath & Path.DirectorySeparatorChar & "btExtractOLDataFiles.ini"
 
+            ' automatic update check, as switched in the Options menu
+            objSelfmade.SucheKeyInSYSDirect("General", "AutoUpdateCheck", SuchKeyValue, IniFileName)
+            mnuSetAutoUpdateCheck.Checked = (SuchKeyValue(1) = True.ToString)
+            Dim c4u As New cls_Check4Update
+            c4u.AutoUpdateCheck(mnuSetAutoUpdateCheck.Checked)
+
             ' Set Language related data
             LoadLanguageData()
             ' set texts

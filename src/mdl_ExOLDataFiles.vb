@@ -12,9 +12,9 @@ Module mdl_ExOLDataFiles
     Public Function AppPath() As String
 
         Dim strTemp As String = System.Reflection.Assembly.GetExecutingAssembly.Location
-        ' Drops the file name and the trailing backslash. Example: "C:\Tools\app.exe" gives
+        ' Drops the file name and the trailing separator. Example: "C:\Tools\app.exe" gives
         ' "C:\Tools".
-        Return Mid(strTemp, 1, InStrRev(strTemp, "\") - 1)
+        Return Mid(strTemp, 1, InStrRev(strTemp, System.IO.Path.DirectorySeparatorChar) - 1)
 
     End Function 'AppPath	
 
@@ -34,9 +34,8 @@ Module mdl_ExOLDataFiles
         Dim i As Short = 0
         Dim y As Short = 0
 
-        ' intFolderItem stays 0, so the path handed to OpenFolder is FolderNames(0), which this
-        ' ReDim has just cleared. objOutlookFolder keeps the picked folder unless that entry names
-        ' a path.
+        ' OpenFolder opens strOutlookFolder, the picked folder or the node chosen in the
+        ' permanent folder list.
         ReDim FolderNames(1)
 
         ' Any failure up to the IPM.Note check, including a cancelled PickFolder that returns
@@ -62,7 +61,7 @@ Module mdl_ExOLDataFiles
             Stop
         End If
 
-        OpenFolder(FolderNames(intFolderItem), objNewNamespace, objOutlookFolder)
+        OpenFolder(strOutlookFolder, objNewNamespace, objOutlookFolder)
 
         If objOutlookFolder.DefaultMessageClass = "IPM.Note" Then
 
@@ -418,9 +417,10 @@ ErrHandler:
 
         Dim str_Temp As String = ""
 
-        ' Cuts the uppercased startup path before "\BIN". Example: "C:\APPS\TOOL\BIN\DEBUG" gives
-        ' "C:\APPS\TOOL". Without "\BIN", Left receives -1 and raises an error.
-        str_Temp = Left(GetStartupPath, InStr(GetStartupPath, System.IO.Path.DirectorySeparatorChar & "BIN") - 1)
+        ' Finds "\BIN" in the uppercased startup path and cuts the real one there. Example:
+        ' "C:\Apps\Tool\bin\Debug" gives "C:\Apps\Tool". Without "\BIN", Left receives -1 and raises
+        ' an error.
+        str_Temp = Left(Windows.Forms.Application.StartupPath, InStr(GetStartupPath, System.IO.Path.DirectorySeparatorChar & "BIN") - 1)
 
         Return str_Temp
 
