@@ -4,7 +4,8 @@ Public Class StartTests
         Dim frm = StartForm()
         Assert.EndsWith(" - [NICHT REGISTRIERTE VERSION]", frm.Text)
         Assert.False(frm.grpOptions.Enabled)
-        Assert.True(File.Exists(Path.Combine(HOMEPath, "Licence.INI")))
+        Dim licence = File.ReadAllText(Path.Combine(HOMEPath, "Licence.INI"))
+        Assert.Contains("ApplName=", licence)
         Assert.True(File.Exists(Path.Combine(HOMEPath, "btExtractOLDataFiles.ini")))
         frm.Close()
     End Sub
