@@ -60,7 +60,7 @@ Public Class frm_ExOLDataFiles
 
             ' automatic update check, as switched in the Options menu
             objSelfmade.SucheKeyInSYSDirect("General", "AutoUpdateCheck", SuchKeyValue, IniFileName)
-            mnuSetAutoUpdateCheck.Checked = (SuchKeyValue(1) = True.ToString)
+            mnuSetAutoUpdateCheck.Checked = (SuchKeyValue(1) = "True")
             Dim c4u As New cls_Check4Update
             c4u.AutoUpdateCheck(mnuSetAutoUpdateCheck.Checked)
 

@@ -9,7 +9,7 @@ Namespace btLogging
     Public Class FileLogger
         Private ReadOnly m_FileName As String
 
-        ''' <summary>True writes the text alone; False puts the time and the entry type before it.</summary>
+        ' The program always sets it; the text is written as it is.
         Public Property LogMinCharacters As Boolean
 
         ''' <summary>A bare file name stands for the file of that name in the user's temp folder.</summary>
@@ -19,13 +19,8 @@ Namespace btLogging
         End Sub
 
         Public Sub WriteLog(ByVal Text As String, ByVal EntryType As EventLogEntryType)
-            File.AppendAllText(m_FileName, LogLine(Text, EntryType, LogMinCharacters) & Environment.NewLine)
+            File.AppendAllText(m_FileName, Text & Environment.NewLine)
         End Sub
-
-        Friend Shared Function LogLine(ByVal Text As String, ByVal EntryType As EventLogEntryType, ByVal MinCharacters As Boolean) As String
-            If MinCharacters Then Return Text
-            Return DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & EntryType.ToString() & ": " & Text
-        End Function
     End Class
 
     Public Class EventLogger
@@ -43,7 +38,7 @@ Namespace btLogging
             If Not EventLog.SourceExists(m_Source) Then EventLog.CreateEventSource(m_Source, EventLogs)
             Using evl As New EventLog(EventLogs)
                 evl.Source = m_Source
-                evl.WriteEntry(FileLogger.LogLine(Text, EntryType, LogMinCharacters), EntryType)
+                evl.WriteEntry(Text, EntryType)
             End Using
         End Sub
     End Class
