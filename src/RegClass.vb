@@ -32,7 +32,7 @@ RegCloseKey Lib "advapi32" (ByVal hKey As Integer) As Integer
         '------------------------------------------------------------
         ' Open RegKey Under KeyRoot {HKEY_LOCAL_MACHINE...}
         '------------------------------------------------------------
-        rc = RegOpenKeyEx(KeyRoot, KeyName, 0, KEY_ALL_ACCESS, hKey)                ' Open Registry Key
+        rc = RegOpenKeyEx(KeyRoot, KeyName, 0, KEY_QUERY_VALUE, hKey)                ' Open Registry Key
         If (rc <> ERROR_SUCCESS) Then GoTo GetKeyError          ' Handle Error
 
         tmpVal = New String(CChar(vbNullChar), 1024)               ' Allocate Variable Space
@@ -56,8 +56,9 @@ RegCloseKey Lib "advapi32" (ByVal hKey As Integer) As Integer
             Case REG_SZ                                         ' String Registry Key Data Type
                 KeyVal = tmpVal                                     ' Copy String Value
             Case REG_DWORD                                      ' Double Word Registry Key Data Type
+                KeyVal = ""                                         ' Start From An Empty Value
                 For i = Len(tmpVal) To 1 Step -1                    ' Convert Each Bit
-                    KeyVal = KeyVal + Hex(Asc(Mid(tmpVal, i, 1)))   ' Build Value Char. By Char.
+                    KeyVal = KeyVal + Right("0" & Hex(Asc(Mid(tmpVal, i, 1))), 2) ' Build Value Char. By Char., Two Digits Each
                 Next
                 KeyVal = "&h" + KeyVal                              ' Convert Double Word To String
         End Select

@@ -41,9 +41,10 @@ Public Class cls_Check4Update
             rfile.Close()
             Dim verFile As New IO.StreamReader(tmpfile)
             Dim verNum As String = verFile.ReadToEnd
-            Dim verCheck As Integer = CInt(verNum.Replace(".", "").Substring(0, 4))
             verFile.Close()
-            If verCheck > CInt(Application.ProductVersion.Replace(".", "")) Then
+            ' Versions are compared part by part, so 1.10 is newer than 1.9
+            Dim verCheck As Version = New Version(verNum.Trim)
+            If verCheck > New Version(Application.ProductVersion) Then
                 MessageBox.Show("A new update is available for download." & Environment.NewLine & "Application version:" & Application.ProductVersion & Environment.NewLine & _
                             "Version from download portal: " & verNum, "Download update", MessageBoxButtons.OK)
                 Dim download As FolderBrowserDialog = New FolderBrowserDialog()
@@ -60,6 +61,8 @@ Public Class cls_Check4Update
             StoreDebugInfoFile("Sub: Check4Update - Message   : ", ex.Message, "", "", "", "")
             StoreDebugInfoFile("Sub: Check4Update - Source    : ", ex.Source, "", "", "", "")
             StoreDebugInfoFile("Sub: Check4Update - StackTrace: ", ex.StackTrace, "", "", "", "")
+            ' A check that the user asked for tells that it failed
+            If NotifyOnNothing Then MessageBox.Show(ex.Message, "Download update", MessageBoxButtons.OK)
         End Try
 
     End Sub

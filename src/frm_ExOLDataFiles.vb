@@ -318,7 +318,7 @@ Error_Handler:
                     SelImageIdx = 1
                     UnselImageIdx = 13
                 ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 0 And _
-                    (objOutlookFolder.Folders.Item(i).Name = "Junk-E-Mail" Or objOutlookFolder.Folders.Item(i).Name = "Junk-E-Mail") Then
+                    (objOutlookFolder.Folders.Item(i).Name = "Junk-E-Mail" Or objOutlookFolder.Folders.Item(i).Name = "Junk E-mail") Then
                     SelImageIdx = 5
                     UnselImageIdx = 13
                 ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 0 And _

@@ -169,7 +169,7 @@ ErrH:
             ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olNoteItem)) Then 'Notes
             ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olTaskItem)) Then 'Tasks
             ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Entwürfe") Or (objFolders.Name = "Drafts")) Then
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Junk-E-Mail") Or (objFolders.Name = "Junk-E-Mail")) Then
+            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Junk-E-Mail") Or (objFolders.Name = "Junk E-mail")) Then
             ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "quarantine") Or (objFolders.Name = "Quarantine")) Then
             ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olPostItem)) Then 'Posts
             ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olDistributionListItem)) Then 'Distribution lists
@@ -198,12 +198,14 @@ ErrH:
 
     ''' <summary>
     ''' Builds a .msg name from the subject (FileAs for contacts) and saves the item. DocumentItems
-    ''' save their attachments instead, and all other types save nothing. Items whose cleaned
-    ''' subjects match get the same file name.
+    ''' save their attachments instead, and all other types save nothing. An item whose name was
+    ''' already exported in this run gets a number, e.g. "Offer (2).msg".
     ''' </summary>
     Private Sub SaveAsMsg(ByVal objItem As Object, ByVal strFolderPath As String, ByVal lb As ListBox)
 
         Dim strFilename As String = String.Empty
+        Dim strBaseName As String
+        Dim intCount As Short
         Dim objAttachment As Outlook.Attachment
 
         ''for debug reason remove the on error resume next line and insert a stop at the select case
@@ -220,10 +222,10 @@ ErrH:
                     strFilename = IIf((Len(strFolderPath & CleanString(objItem.Subject)) > 255), Left(CleanString(objItem.Subject), 255 - Len(strFolderPath)), CleanString(objItem.Subject)) & ".msg"
                 Case "MailItem"
                     strFilename = IIf((Len(strFolderPath & CleanString(objItem.Subject)) > 255), Left(CleanString(objItem.Subject), 255 - Len(strFolderPath)), CleanString(objItem.Subject)) & ".msg"
-                    ' If computing the name raised an error, it is rebuilt from the folder path
-                    ' and the subject without the length limit.
+                    ' If computing the name raised an error, it is rebuilt from the subject
+                    ' without the length limit.
                     If Err.Number > 0 Then
-                        strFilename = strFolderPath & "\" & CleanString(objItem.Subject) & ".msg"
+                        strFilename = CleanString(objItem.Subject) & ".msg"
                     End If
                 Case "NoteItem"
                     strFilename = CleanString(objItem.Subject) & ".msg"
@@ -235,31 +237,40 @@ ErrH:
                     ' Each attachment is saved under its own cleaned file name. The DocumentItem
                     ' itself is not saved (see its empty case below).
                     For Each objAttachment In objItem.Attachments
+                        Err.Clear()
                         strFilename = CleanString(objAttachment.FileName)
                         objAttachment.SaveAsFile(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
-                        lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
+                        If Err.Number = 0 Then lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
                     Next
                 Case Else
                     strFilename = ""
             End Select
-            ' This second Select does the saving. Under Resume Next the path is added to the list
-            ' even when SaveAs failed.
+            ' Items with the same subject would overwrite each other's file.
+            strBaseName = strFilename
+            intCount = 1
+            Do While TypeName(objItem) <> "DocumentItem" And lb.Items.Contains(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
+                intCount += 1
+                strFilename = Left(strBaseName, Len(strBaseName) - 4) & " (" & intCount & ").msg"
+            Loop
+            ' This second Select does the saving. A path is added to the list only when its
+            ' SaveAs succeeded.
+            Err.Clear()
             Select Case TypeName(objItem)
                 Case "AppointmentItem"
                     objItem.SaveAs(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
-                    lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
+                    If Err.Number = 0 Then lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
                 Case "MailItem"
                     objItem.SaveAs(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
-                    lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
+                    If Err.Number = 0 Then lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
                 Case "NoteItem"
                     objItem.SaveAs(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
-                    lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
+                    If Err.Number = 0 Then lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
                 Case "TaskItem"
                     objItem.SaveAs(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
-                    lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
+                    If Err.Number = 0 Then lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
                 Case "ContactItem"
                     objItem.SaveAs(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
-                    lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
+                    If Err.Number = 0 Then lb.Items.Add(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
                 Case "DocumentItem"
                 Case Else
                     strFilename = ""
@@ -357,8 +368,8 @@ ErrHandler:
             objFolder = objFolder.Folders.Add(sDir)
             Resume Next
         End If
-        ' Any other error ends the sub silently, leaving objFolder at the last level that
-        ' resolved.
+        ' Any other error ends the sub with objFolder set to Nothing, so the caller does not use
+        ' a level above the one asked for.
         If Err.Number = 424 Then
             'This error can be ignored. It is due to the fact that we have already
             'reached destination container and still have sub folder to resolve. This
@@ -366,6 +377,7 @@ ErrHandler:
             'not in sync with the rest of the recursisve call-stack
             Resume Next
         End If
+        objFolder = Nothing
 
     End Sub 'OpenFolder
 

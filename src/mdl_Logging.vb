@@ -39,8 +39,9 @@ Module mdl_Logging
             'If the debug file cannot be generated create a messagebox with the info
             DebugMsg = ex.Message & vbNewLine
             DebugMsg &= ex.StackTrace
-            ' MsgBox2ScrnBox also writes through Print2DebugFile, so the error text goes to the
-            ' file as well when the file can be written.
+            ' File output is switched off first, so that MsgBox2ScrnBox and StoreDebugInfoFile,
+            ' which write through Print2DebugFile, do not fail on the same file again.
+            fnc_ExOLDataFiles.DebugOutputOn = False
             Call MsgBox2ScrnBox(DebugMsg, MsgBoxStyle.Critical)
 
             'Store the Error in the Debug Info file
@@ -118,7 +119,7 @@ Module mdl_Logging
             Call MsgBox2ScrnBox(DebugMsg, MsgBoxStyle.Critical)
 
             'Store the Error in the Debug Info file
-            Call StoreDebugInfoEvent("Source: " & ex.Source, "Message: " & ex.Message, "StackTrace: " & ex.StackTrace)
+            Call StoreDebugInfoFile("Source: " & ex.Source, "Message: " & ex.Message, "StackTrace: " & ex.StackTrace)
         End Try
     End Sub
 
@@ -167,7 +168,8 @@ Module mdl_Logging
     End Sub
 
     ''' <summary>
-    ''' Connects to the given port on this machine's own host name.
+    ''' Connects to the given port on this machine's own host name. A failure clears
+    ''' DebugTcpSocketOn before it is logged, so the log does not try the socket again.
     ''' </summary>
     Public Function OpenSocket(portno As Integer) As Boolean
         Try
@@ -175,6 +177,7 @@ Module mdl_Logging
             Log.ActivateTcpSocket(hostName, portno)
             Return True
         Catch ex As Exception
+            fnc_ExOLDataFiles.DebugTcpSocketOn = False
             Call StoreDebugInfoFile("Source: " & ex.Source, "Message: " & ex.Message, "StackTrace: " & ex.StackTrace)
             Return False
         End Try

@@ -11,7 +11,7 @@ Public Class ExtractTests
 
     <Fact>
     Public Sub PickedMailFolderIsExportedAndListed()
-        MakeStore()
+        Dim store = MakeStore()
         Dim export = NewTempDir()
         Dim frm = StartForm()
         Dim dialogs = Extract(frm, "Personal Folder/Inbox", export)
@@ -30,6 +30,20 @@ Public Class ExtractTests
 
         ' a cancelled pick says that nothing could be opened
         Assert.Single(Extract(frm, Nothing, export))
+
+        ' a mail with the same subject is kept beside the first, under a number
+        File.WriteAllText(Path.Combine(store, "Personal Folder", "Inbox", "offer2.mail"), "From: other" & vbLf & "Subject: Re: [Offer] a/b?")
+        export = NewTempDir()
+        Extract(frm, "Personal Folder/Inbox", export)
+        dir = Path.Combine(export, "Personal FolderInbox")
+        Assert.Equal({Path.Combine(dir, "Re (Offer) a-b.msg"), Path.Combine(dir, "Re (Offer) a-b (2).msg"), Path.Combine(dir, "report.pdf")}, frm.lstDataFiles.Items.Cast(Of String)())
+        Assert.Contains("From: other", File.ReadAllText(Path.Combine(dir, "Re (Offer) a-b (2).msg")))
+
+        ' a file dropped as the export folder takes nothing, so nothing is listed
+        export = Path.Combine(NewTempDir(), "a.txt")
+        File.WriteAllText(export, "")
+        Extract(frm, "Personal Folder/Inbox", export)
+        Assert.Equal(0, frm.lstDataFiles.Items.Count)
 
         frm.lstDataFiles.Items.Add("x")
         frm.btnClearListbox.PerformClick()

@@ -65,6 +65,56 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub LogFailuresAreShownOnceAndLogNoFurther()
+        Dim log = Path.Combine(NewTempDir(), "debug.log")
+        File.WriteAllText(log, "")
+        Dim shown As New List(Of Form)
+        Dim closeEach As Action(Of Form) = Nothing
+        closeEach = Sub(dlg)
+                        If Not shown.Contains(dlg) Then shown.Add(dlg)
+                        ' from the second box on, the log works again, so that a repeating report ends
+                        If shown.Count > 1 Then
+                            DebugOutputFile = log
+                            Environment.SetEnvironmentVariable("MONO_EVENTLOG_TYPE", "null")
+                        End If
+                        CloseDialogs(closeEach)
+                    End Sub
+        Try
+            ' a socket that does not answer is switched off
+            Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Any, 0)
+            probe.Start()
+            portno = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+            probe.Stop()
+            DebugOutputOn = False
+            DebugTcpSocketOn = True
+            StoreDebugInfoFile("socket")
+            Assert.False(DebugTcpSocketOn)
+
+            ' a debug file that cannot be written is reported once
+            DebugOutputOn = True
+            DebugOutputFile = Path.Combine(log, "missing", "debug.log")
+            CloseDialogs(closeEach)
+            StoreDebugInfoFile("file")
+            Assert.Single(shown)
+
+            ' an event log that cannot be written is reported once, in the debug file
+            shown.Clear()
+            DebugOutputOn = True
+            DebugOutputFile = log
+            Environment.SetEnvironmentVariable("MONO_EVENTLOG_TYPE", "local:" & Path.Combine(log, "events"))
+            CloseDialogs(closeEach)
+            Print2DebugEvent("event", True)
+            Assert.Single(shown)
+            Assert.Contains("Info line 1: Message: ", File.ReadAllText(log))
+        Finally
+            Environment.SetEnvironmentVariable("MONO_EVENTLOG_TYPE", Nothing)
+            DebugOutputFile = "btExOLDataFiles_Debug.log"
+            DebugOutputOn = False
+            DebugTcpSocketOn = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AboutBoxShowsTheLicenceFileOrThatThereIsNone()
         Dim frm = StartForm()
         frm.btnAbout.PerformClick()

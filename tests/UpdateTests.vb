@@ -38,6 +38,24 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
+    Public Sub NewerVersionIsFoundPartByPart()
+        ServeVersion("1.10")
+        ' Application.ProductVersion is the runner's here; in a domain with no entry program it is
+        ' the program's own, as when the program runs
+        Dim domain = AppDomain.CreateDomain("check", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        domain.DoCallBack(AddressOf CheckInOwnDomain)
+        Assert.Equal("Download update", domain.GetData("dialog"))
+        AppDomain.Unload(domain)
+    End Sub
+
+    Private Shared Sub CheckInOwnDomain()
+        ' the offer, then the folder dialog for the download, which is cancelled
+        Dim dialogs = CloseDialogs(Sub(dlg) CloseDialogs())
+        Call New cls_Check4Update().Check4Update(False)
+        AppDomain.CurrentDomain.SetData("dialog", dialogs.FirstOrDefault()?.Text)
+    End Sub
+
+    <Fact>
     Public Sub AutomaticCheckIsReadBackAtStart()
         Dim frm = StartForm()
         frm.mnuSetAutoUpdateCheck.PerformClick()
