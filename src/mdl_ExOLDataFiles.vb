@@ -245,7 +245,8 @@ ErrH:
                 Case Else
                     strFilename = ""
             End Select
-            ' Items with the same subject would overwrite each other's file.
+            ' A name already listed in this run gets a number, so that items with the same subject
+            ' do not overwrite each other's file.
             strBaseName = strFilename
             intCount = 1
             Do While TypeName(objItem) <> "DocumentItem" And lb.Items.Contains(strFolderPath & System.IO.Path.DirectorySeparatorChar & strFilename)
