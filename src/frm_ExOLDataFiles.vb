@@ -101,7 +101,7 @@ Public Class frm_ExOLDataFiles
         Dim j As Short
         Dim strFolder As String
         Dim strSubFolder As String
-        Dim DefaultItemType As Short
+        Dim intStoreIndex As Short
         Dim TreeParentNodes As TreeNode
         Dim TreeChildNodes As TreeNode
         Dim pobj_theFolders As Microsoft.Office.Interop.Outlook.MAPIFolder
@@ -135,10 +135,9 @@ Public Class frm_ExOLDataFiles
             ' add subfolder name to tree view
             TreeView1.Nodes.Add(node1)
 
-            ' DefaultItemType here holds the 1-based store index, not an Outlook item type; the
-            ' top-level node for store n is Nodes(n - 1), which holds only while every store adds
-            ' exactly one root node, in order.
-            DefaultItemType = intFolderCount
+            ' The top-level node for store n is Nodes(n - 1), which holds only while every store
+            ' adds exactly one root node, in order.
+            intStoreIndex = intFolderCount
 
             ' Get subfolder names
             If pobj_theFolders.Folders.Count <> 0 Then
@@ -160,13 +159,13 @@ Public Class frm_ExOLDataFiles
                         Dim node2 As New TreeNode(strSubFolder, intSelImageIdx, intUnselImageIdx)
 
                         ' add subfolder name to tree view
-                        TreeView1.Nodes.Item(DefaultItemType - 1).Nodes.Add(node2)
+                        TreeView1.Nodes.Item(intStoreIndex - 1).Nodes.Add(node2)
 
                         ' refresh screen
                         Application.DoEvents()
 
                         ' transfer node data to child
-                        TreeParentNodes = TreeView1.Nodes.Item(DefaultItemType - 1)
+                        TreeParentNodes = TreeView1.Nodes.Item(intStoreIndex - 1)
                         ' The node just added is looked up by position j - 1, because Outlook
                         ' folder collections are 1-based and tree nodes are 0-based.
                         TreeChildNodes = TreeParentNodes.Nodes.Item(j - 1)
@@ -561,7 +560,7 @@ Error_Handler:
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks>overwrite the existing filename</remarks>
-    Private Sub btnSaveDataFiles_Click(sender As Object, e As EventArgs) Handles btnAddDataFiles.Click
+    Private Sub btnAddDataFiles_Click(sender As Object, e As EventArgs) Handles btnAddDataFiles.Click
         Dim objSelfmade As New cls_SelfmadeClass
         Dim retFileName As String
 
