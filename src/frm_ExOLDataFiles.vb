@@ -263,16 +263,16 @@ Error_Handler:
             ' 10 Inbox, 9 Outbox, 3 SenItems, 1 Draft, 5 Junk, 0 task, 4 journal, 6 calfolder, 7
             ' contact, 8 notes.
             If level = 0 Then
-                ' Mail folders (type 0) are told apart only by their German or English display
+                ' Mail folders are told apart only by their German or English display
                 ' name; any other name or language falls through to 12 (folderlist.gif).
-                If objOutlookFolder.DefaultItemType = 0 And _
+                If objOutlookFolder.DefaultItemType = Outlook.OlItemType.olMailItem And _
                    (objOutlookFolder.Name = "Persönliche Ordner" Or objOutlookFolder.Name = "Personal Folder") Then
                     SelImageIdx = 14
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.DefaultItemType = 0 And Strings.Left(objOutlookFolder.Name, 9) = "Mailbox -" Then
+                ElseIf objOutlookFolder.DefaultItemType = Outlook.OlItemType.olMailItem And Strings.Left(objOutlookFolder.Name, 9) = "Mailbox -" Then
                     SelImageIdx = 14
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.DefaultItemType = 6 Then
+                ElseIf objOutlookFolder.DefaultItemType = Outlook.OlItemType.olPostItem Then
                     SelImageIdx = 12
                     UnselImageIdx = 13
                 Else
@@ -281,53 +281,53 @@ Error_Handler:
                 End If
             Else
                 ' deleted objects
-                If objOutlookFolder.Folders.Item(i).DefaultItemType = 0 And _
+                If objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And _
                     (objOutlookFolder.Folders.Item(i).Name = "Gelöschte Objekte" Or objOutlookFolder.Folders.Item(i).Name = "Deleted Items") Then
                     SelImageIdx = 2
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 0 And _
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And _
                     (objOutlookFolder.Folders.Item(i).Name = "Posteingang" Or objOutlookFolder.Folders.Item(i).Name = "Inbox") Then
                     SelImageIdx = 10
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 0 And _
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And _
                      (objOutlookFolder.Folders.Item(i).Name = "Postausgang" Or objOutlookFolder.Folders.Item(i).Name = "Outbox") Then
                     SelImageIdx = 9
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 0 And _
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And _
                     (objOutlookFolder.Folders.Item(i).Name = "Gesendete Objekte" Or objOutlookFolder.Folders.Item(i).Name = "Sent Items") Then
                     SelImageIdx = 3
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 1 Then
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olAppointmentItem Then
                     SelImageIdx = 6
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 2 Then
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olContactItem Then
                     SelImageIdx = 7
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 4 Then
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olJournalItem Then
                     SelImageIdx = 4
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 5 Then
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olNoteItem Then
                     SelImageIdx = 8
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 3 Then
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olTaskItem Then
                     SelImageIdx = 0
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 0 And _
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And _
                     (objOutlookFolder.Folders.Item(i).Name = "Entwürfe" Or objOutlookFolder.Folders.Item(i).Name = "Drafts") Then
                     SelImageIdx = 1
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 0 And _
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And _
                     (objOutlookFolder.Folders.Item(i).Name = "Junk-E-Mail" Or objOutlookFolder.Folders.Item(i).Name = "Junk E-mail") Then
                     SelImageIdx = 5
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 0 And _
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And _
                     (objOutlookFolder.Folders.Item(i).Name = "quarantine" Or objOutlookFolder.Folders.Item(i).Name = "Quarantine") Then
                     SelImageIdx = 12
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 6 Then
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olPostItem Then
                     SelImageIdx = 12
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = 7 Then
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olDistributionListItem Then
                     SelImageIdx = 12
                     UnselImageIdx = 13
                 Else
@@ -682,7 +682,7 @@ Error_Handler:
         Dim c4u As New cls_Check4Update
 
 
-        c4u.Check4Update(1)
+        c4u.Check4Update(True)
 
     End Sub
 
