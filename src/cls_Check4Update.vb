@@ -6,7 +6,6 @@ Public Class cls_Check4Update
     Private Client As New System.Net.WebClient
     ' Check if there is a new version to download
     Public Sub AutoUpdateCheck(Check4Updates As Boolean)
-        Dim Self As New cls_SelfmadeClass
         If Check4Updates = True Then Check4Update(False)
     End Sub
     Public Sub Check4Update(NotifyOnNothing As Boolean)
@@ -20,7 +19,7 @@ Public Class cls_Check4Update
             ProductFile = "btExOLDataFilesSetup.exe"
             VerCode = "http://updates.example/data/btExOLDataFiles/version.html"
             Downuri = "http://updates.example/data/btExOLDataFiles/" & ProductFile
-            Dim vReq As System.Net.HttpWebRequest = DirectCast(System.Net.WebRequest.Create(VerCode.ToString), System.Net.HttpWebRequest)
+            Dim vReq As System.Net.HttpWebRequest = DirectCast(System.Net.WebRequest.Create(VerCode), System.Net.HttpWebRequest)
             ' Read version response from website, extract to temp file then read the temp file
             Dim vRes As System.Net.HttpWebResponse = DirectCast(vReq.GetResponse(), System.Net.HttpWebResponse)
             Dim byteStream As IO.Stream = vRes.GetResponseStream()
@@ -50,7 +49,7 @@ Public Class cls_Check4Update
                 Dim download As FolderBrowserDialog = New FolderBrowserDialog()
                 Dim folderBrowserResult As DialogResult = download.ShowDialog()
                 If folderBrowserResult = Windows.Forms.DialogResult.OK Then
-                    Client.DownloadFile(Downuri, download.SelectedPath.ToString & IO.Path.DirectorySeparatorChar & ProductFile)
+                    Client.DownloadFile(Downuri, download.SelectedPath & IO.Path.DirectorySeparatorChar & ProductFile)
                 End If
             ElseIf NotifyOnNothing Then
                 MessageBox.Show("There are currently no updates available." & Environment.NewLine & "Application version:" & Application.ProductVersion & Environment.NewLine & _

@@ -4,7 +4,6 @@ Imports System.Globalization
 ''' One entry of the language box: the culture and the name shown for it.
 ''' </summary>
 Public Class cls_CultureInfoDisplayItem
-    ' Settable, since a late-bound DisplayName passed ByRef is written back after the call.
     Public Property CultureInfo As CultureInfo
     Public Property DisplayName As String
 

@@ -73,8 +73,7 @@ Public Class frm_ExOLDataFiles
             pickFolderFlg = True
 
             LicCheck = True
-            Dim o As Form = Me
-            CheckVersion(o)
+            CheckVersion(Me)
 
             ' Options are disabled only when LicCheck is False after CheckVersion and the program
             ' is not run from the IDE.
@@ -118,7 +117,7 @@ Public Class frm_ExOLDataFiles
 
         Dim pobj_olkApp As New Microsoft.Office.Interop.Outlook.Application
         Dim pobj_Namespace As Microsoft.Office.Interop.Outlook.NameSpace = pobj_olkApp.GetNamespace("MAPI")
-        Dim cultureItem As Object = CType(cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
+        Dim cultureItem As cls_CultureInfoDisplayItem = CType(cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
 
         ' Get folder list
         For intFolderCount = 1 To pobj_Namespace.Folders.Count
@@ -148,7 +147,7 @@ Public Class frm_ExOLDataFiles
                         strSubFolder = pobj_theFolders.Folders.Item(j).Name
 
                         ' Exchange function call to keep Singleton design pattern
-                        msg = CStr(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message1", cultureItem.CultureInfo))
+                        msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message1", cultureItem.CultureInfo)
 
                         ' Update user information
                         zUpdateStatus(msg)
@@ -180,7 +179,7 @@ Public Class frm_ExOLDataFiles
         TreeView1.EndUpdate()
 
         ' Exchange function call to keep Singleton design pattern
-        msg = CStr(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message2", cultureItem.CultureInfo))
+        msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message2", cultureItem.CultureInfo)
 
         zUpdateStatus(msg)
         Exit Sub
@@ -217,8 +216,8 @@ Error_Handler:
                 strFolder = objOutlookFolder.Folders.Item(i).Name
 
                 ' Exchange function call to keep Singleton design pattern
-                Dim cultureItem As Object = CType(cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-                msg = CStr(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message1", cultureItem.CultureInfo))
+                Dim cultureItem As cls_CultureInfoDisplayItem = CType(cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
+                msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message1", cultureItem.CultureInfo)
                 zUpdateStatus(msg)
 
                 ' Determine folder icons
@@ -570,11 +569,8 @@ Error_Handler:
         ' Mark Buttons
         MarkButtonsOLdataFiles(1)
 
-        ' This instance reads and writes the OpenFolder key; SuchKeyValue(1) holds the value read.
-        Dim objSelfmade2 As New cls_SelfmadeClass
-
         ' check for the last directory location
-        objSelfmade2.SucheKeyInSYSDirect("General", "OpenFolder", SuchKeyValue, IniFileName)
+        objSelfmade.SucheKeyInSYSDirect("General", "OpenFolder", SuchKeyValue, IniFileName)
 
         ' assign
         retFileName = SuchKeyValue(1)
@@ -603,7 +599,7 @@ Error_Handler:
         txtDataFiles.Text = retFileName
 
         ' write this location into the INI-file
-        objSelfmade2.PutKeyInSYSDirect("General", "OpenFolder", retFileName, IniFileName)
+        objSelfmade.PutKeyInSYSDirect("General", "OpenFolder", retFileName, IniFileName)
 
         ' reset Cursor
         Call SetHourglass(False)
@@ -709,8 +705,7 @@ Error_Handler:
     '''   Change Language of the Form data
     ''' </remarks>
     Private Sub btnApplyLanguage_Click(sender As Object, e As EventArgs) Handles btnApplyLanguage.Click
-        ' Declared As Object, so CultureInfo is resolved at run time on the selected item.
-        Dim cultureItem As Object = CType(cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
+        Dim cultureItem As cls_CultureInfoDisplayItem = CType(cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
         cls_FormLanguageSwitchSingleton.Instance.ChangeLanguage(Me, cultureItem.CultureInfo)
 
         ' column titles
@@ -744,18 +739,18 @@ Error_Handler:
     ''' <remarks></remarks>
     Sub LoadMenuText()
         Dim strMessage As String
-        Dim cultureItem As Object = CType(cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
+        Dim cultureItem As cls_CultureInfoDisplayItem = CType(cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
 
         ' menu Options
-        strMessage = CStr(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu1", cultureItem.CultureInfo))
+        strMessage = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu1", cultureItem.CultureInfo)
         mnuOptions.Text = strMessage
 
         ' menu Check for Updates
-        strMessage = CStr(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu2", cultureItem.CultureInfo))
+        strMessage = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu2", cultureItem.CultureInfo)
         mnuCheck4Updates.Text = strMessage
 
         ' menu Automatic Update Check
-        strMessage = CStr(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu3", cultureItem.CultureInfo))
+        strMessage = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu3", cultureItem.CultureInfo)
         mnuSetAutoUpdateCheck.Text = strMessage
 
     End Sub
@@ -768,10 +763,10 @@ Error_Handler:
 
         Dim languageColl As New cls_LanguageCollector
         Dim count As Integer
-        Dim collection As Object = languageColl.GetLanguages(cls_LanguageCollector.LanguageNameDisplay.EnglishNativeBoth, count)
+        Dim collection As cls_CultureInfoDisplayItem() = languageColl.GetLanguages(cls_LanguageCollector.LanguageNameDisplay.EnglishNativeBoth, count)
 
         ' Load combobox
-        cmbLanguage.Items.AddRange(CType(collection, Object()))
+        cmbLanguage.Items.AddRange(collection)
 
         ' read from INI file
         objSelfmade.SucheKeyInSYSDirect("General", "Language", SuchKeyValue, IniFileName)

@@ -46,7 +46,7 @@ Module mdl_ExOLDataFiles
         objNewNamespace = objNewOutlookApp.GetNamespace("MAPI")
 
         If pickFolderFlg Then
-            objOutlookFolder = CType(objNewNamespace.PickFolder, Outlook.MAPIFolder)
+            objOutlookFolder = objNewNamespace.PickFolder
             strOutlookFolder = objOutlookFolder.FolderPath
         Else
             strOutlookFolder = "//" & StatusText
@@ -86,11 +86,11 @@ Module mdl_ExOLDataFiles
                 System.IO.Directory.CreateDirectory(str_Path)
             End If
 
-            y = CType(objOutlookFolder.Items, Outlook.Items).Count
+            y = objOutlookFolder.Items.Count
 
-            For Each objItemNote In CType(objOutlookFolder.Items, Outlook.Items)
+            For Each objItemNote In objOutlookFolder.Items
 
-                i = CType(i + 1, Int16)
+                i += 1
 
                 ''progressbar control via toolstripcontrols
                 tspb.Maximum = y
