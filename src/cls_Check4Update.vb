@@ -1,7 +1,6 @@
 Public Class cls_Check4Update
     Dim ProductFile As String
     ' Just name the files you want the program check for
-    Dim Version As String
     Public Shared Downuri As String
     Private Client As New System.Net.WebClient
     ' Check if there is a new version to download

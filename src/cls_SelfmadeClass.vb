@@ -10,9 +10,9 @@ Imports btINIhelper
 Public Class cls_SelfmadeClass
 
     Function GetFileName(ByVal OpenFolder As String) As String
-        Dim SelFolder As New OpenFileDialog
+        Dim SelFile As New OpenFileDialog
         If OpenFolder.Length = 0 Then OpenFolder = AppPath()
-        With SelFolder
+        With SelFile
             .InitialDirectory = OpenFolder
             .Filter = "MS Word-Dateien (*.DOC, *.DOCX, *.DOCM)|*.DOC; *.DOCX; *.DOCM|Rich Text Format (*.RTF)|*.RTF|Adobe PDF-Dateien(*.PDF)|*.PDF"
             .Title = "Verzeichnis wählen..."
@@ -20,13 +20,13 @@ Public Class cls_SelfmadeClass
             .RestoreDirectory = True
             .ShowDialog()
         End With
-        Return SelFolder.FileName
+        Return SelFile.FileName
     End Function
 
     Function GetImageFileName(ByVal OpenFolder As String) As String
-        Dim SelFolder As New OpenFileDialog
+        Dim SelFile As New OpenFileDialog
         If OpenFolder.Length = 0 Then OpenFolder = AppPath()
-        With SelFolder
+        With SelFile
             .InitialDirectory = OpenFolder
             .Filter = "All Dateien(*.*)|*.*"
             .Title = "Bilddatei wählen..."
@@ -34,12 +34,12 @@ Public Class cls_SelfmadeClass
             .RestoreDirectory = True
             .ShowDialog()
         End With
-        Return SelFolder.FileName
+        Return SelFile.FileName
     End Function
 
     Function PutFileName() As String
-        Dim SelFolder As New SaveFileDialog
-        With SelFolder
+        Dim SelFile As New SaveFileDialog
+        With SelFile
             .InitialDirectory = AppPath()
             .Filter = "TXT-Dateien (*.TXT)|*.TXT|Alle (*.*)|*.*"
             .Title = "Textdatei angeben..."
@@ -47,7 +47,7 @@ Public Class cls_SelfmadeClass
             .RestoreDirectory = True
             .ShowDialog()
         End With
-        Return SelFolder.FileName
+        Return SelFile.FileName
     End Function
 
     Function GetPathName(ByVal startPath As String) As String
@@ -69,15 +69,15 @@ Public Class cls_SelfmadeClass
     End Function
 
     Public Function SaveFileName() As String
-        Dim SelFolder As New SaveFileDialog
-        With SelFolder
+        Dim SelFile As New SaveFileDialog
+        With SelFile
             .InitialDirectory = AppPath()
             .Filter = "All files (*.*)|*.*"
             .FilterIndex = 2
             .RestoreDirectory = True
             .ShowDialog()
         End With
-        Return SelFolder.FileName
+        Return SelFile.FileName
     End Function
 
     Public Sub SucheKeyInSYSDirect(ByRef sName As String, ByRef KName As String, ByRef SuchKeyValue() As String, ByRef Datei As String)

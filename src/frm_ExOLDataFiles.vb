@@ -11,7 +11,7 @@ Public Class frm_ExOLDataFiles
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_ExOLDataFiles_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim objSelfmade As New cls_SelfmadeClass
 
@@ -86,9 +86,9 @@ Public Class frm_ExOLDataFiles
         Catch ex As Exception
             ' Start-up errors are only logged; the form still opens with whatever state was set
             ' before the failure.
-            StoreDebugInfoFile("Sub: frm_btOLSynchronizeFolders_Load - Message   : ", ex.Message, "", "", "", "")
-            StoreDebugInfoFile("Sub: frm_btOLSynchronizeFolders_Load - Source    : ", ex.Source, "", "", "", "")
-            StoreDebugInfoFile("Sub: frm_btOLSynchronizeFolders_Load - StackTrace: ", ex.StackTrace, "", "", "", "")
+            StoreDebugInfoFile("Sub: frm_ExOLDataFiles_Load - Message   : ", ex.Message, "", "", "", "")
+            StoreDebugInfoFile("Sub: frm_ExOLDataFiles_Load - Source    : ", ex.Source, "", "", "", "")
+            StoreDebugInfoFile("Sub: frm_ExOLDataFiles_Load - StackTrace: ", ex.StackTrace, "", "", "", "")
         End Try
     End Sub
 
@@ -561,7 +561,7 @@ Error_Handler:
     ''' <remarks>overwrite the existing filename</remarks>
     Private Sub btnAddDataFiles_Click(sender As Object, e As EventArgs) Handles btnAddDataFiles.Click
         Dim objSelfmade As New cls_SelfmadeClass
-        Dim retFileName As String
+        Dim retPathName As String
 
         ' set cursor
         Call SetHourglass(True)
@@ -573,33 +573,33 @@ Error_Handler:
         objSelfmade.SucheKeyInSYSDirect("General", "OpenFolder", SuchKeyValue, IniFileName)
 
         ' assign
-        retFileName = SuchKeyValue(1)
+        retPathName = SuchKeyValue(1)
 
         ' if not exiting retrieve user's temp directory
-        If Not Directory.Exists(retFileName) Then
+        If Not Directory.Exists(retPathName) Then
             ' A missing or deleted saved folder falls back to the user's temp folder as the dialog
             ' start.
-            retFileName = Path.GetTempPath()
+            retPathName = Path.GetTempPath()
         End If
 
         ' let the user pick the folder
-        retFileName = objSelfmade.GetPathName(retFileName)
+        retPathName = objSelfmade.GetPathName(retPathName)
 
         ' if not exiting retrieve user's temp directory
-        If Not Directory.Exists(retFileName) Then
+        If Not Directory.Exists(retPathName) Then
             ' A cancelled or invalid pick also ends at the temp folder; the path is then given a
             ' trailing separator, e.g. "C:\Out" becomes "C:\Out\", before it is shown and saved.
-            retFileName = Path.GetTempPath()
+            retPathName = Path.GetTempPath()
         End If
 
         ' attach backslash?
-        If Strings.Right(retFileName, 1) <> Path.DirectorySeparatorChar Then retFileName += Path.DirectorySeparatorChar
+        If Strings.Right(retPathName, 1) <> Path.DirectorySeparatorChar Then retPathName += Path.DirectorySeparatorChar
 
         ' transfer
-        txtDataFiles.Text = retFileName
+        txtDataFiles.Text = retPathName
 
         ' write this location into the INI-file
-        objSelfmade.PutKeyInSYSDirect("General", "OpenFolder", retFileName, IniFileName)
+        objSelfmade.PutKeyInSYSDirect("General", "OpenFolder", retPathName, IniFileName)
 
         ' reset Cursor
         Call SetHourglass(False)

@@ -5,7 +5,7 @@ Public NotInheritable Class frm_SplashScreen
     ''' The version label's designer text is used as a format string, e.g. version 4.8 shows as
     ''' "Version 4.08".
     ''' </summary>
-    Private Sub SplashScreen1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_SplashScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '  Set up the dialog text at runtime according to the application's assembly information.
 
         'Application title

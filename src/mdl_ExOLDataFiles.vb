@@ -29,8 +29,6 @@ Module mdl_ExOLDataFiles
         Dim objNewOutlookApp As Outlook.Application
         Dim objNewNamespace As Outlook.NameSpace
         Dim objOutlookFolder As Outlook.MAPIFolder
-        Dim strFolderName As String = String.Empty
-        Dim intFolderItem As Int16
         Dim i As Short = 0
         Dim y As Short = 0
 
@@ -71,7 +69,6 @@ Module mdl_ExOLDataFiles
 
             Dim objItemNote As Object
             Dim str_Path As String = String.Empty
-            Dim cAttachment As String = String.Empty
 
             If Not System.IO.Directory.Exists(strPath) Then
                 System.IO.Directory.CreateDirectory(strPath)
@@ -140,7 +137,7 @@ ErrH:
     ''' </summary>
     Public Sub ReadSubFolders(ByRef objOutlookFolder As Object, ByVal strFolder As String, ByVal lb As ListBox)
 
-        Dim objFolders As Outlook.MAPIFolder
+        Dim objChildFolder As Outlook.MAPIFolder
         Dim objSubFolder As Object
         Dim strSearchFolder As String = String.Empty
 
@@ -156,33 +153,33 @@ ErrH:
         ' Only folders that reach the final Else are exported: mail-type folders whose name is not
         ' in the German or English list below. Every non-mail item type is skipped whatever its
         ' name.
-        For Each objFolders In objOutlookFolder.Folders
-            If ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Gelöschte Objekte") Or (objFolders.Name = "Deleted Items")) Then
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Posteingang") Or (objFolders.Name = "Inbox")) Then
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Postausgang") Or (objFolders.Name = "Outbox")) Then
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Gesendete Objekte") Or (objFolders.Name = "Sent Items")) Then
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Lokale Fehler") Or (objFolders.Name = "Local Error")) Then
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Konflikte") Or (objFolders.Name = "Conflicts")) Then
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olAppointmentItem)) Then 'Appointments
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olContactItem)) Then 'Contacts
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olJournalItem)) Then 'Journal
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olNoteItem)) Then 'Notes
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olTaskItem)) Then 'Tasks
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Entwürfe") Or (objFolders.Name = "Drafts")) Then
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "Junk-E-Mail") Or (objFolders.Name = "Junk E-mail")) Then
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objFolders.Name = "quarantine") Or (objFolders.Name = "Quarantine")) Then
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olPostItem)) Then 'Posts
-            ElseIf ((objFolders.DefaultItemType = Outlook.OlItemType.olDistributionListItem)) Then 'Distribution lists
+        For Each objChildFolder In objOutlookFolder.Folders
+            If ((objChildFolder.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objChildFolder.Name = "Gelöschte Objekte") Or (objChildFolder.Name = "Deleted Items")) Then
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objChildFolder.Name = "Posteingang") Or (objChildFolder.Name = "Inbox")) Then
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objChildFolder.Name = "Postausgang") Or (objChildFolder.Name = "Outbox")) Then
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objChildFolder.Name = "Gesendete Objekte") Or (objChildFolder.Name = "Sent Items")) Then
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objChildFolder.Name = "Lokale Fehler") Or (objChildFolder.Name = "Local Error")) Then
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objChildFolder.Name = "Konflikte") Or (objChildFolder.Name = "Conflicts")) Then
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olAppointmentItem)) Then 'Appointments
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olContactItem)) Then 'Contacts
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olJournalItem)) Then 'Journal
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olNoteItem)) Then 'Notes
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olTaskItem)) Then 'Tasks
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objChildFolder.Name = "Entwürfe") Or (objChildFolder.Name = "Drafts")) Then
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objChildFolder.Name = "Junk-E-Mail") Or (objChildFolder.Name = "Junk E-mail")) Then
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olMailItem)) And ((objChildFolder.Name = "quarantine") Or (objChildFolder.Name = "Quarantine")) Then
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olPostItem)) Then 'Posts
+            ElseIf ((objChildFolder.DefaultItemType = Outlook.OlItemType.olDistributionListItem)) Then 'Distribution lists
             Else
                 Dim objItem As Object
                 ' The Outlook folder name is used as given, without CleanString.
-                strSearchFolder = strFolder & System.IO.Path.DirectorySeparatorChar & objFolders.Name
+                strSearchFolder = strFolder & System.IO.Path.DirectorySeparatorChar & objChildFolder.Name
                 If Not System.IO.Directory.Exists(strSearchFolder) Then
                     System.IO.Directory.CreateDirectory(strSearchFolder)
                 End If
 
-                For Each objItem In objFolders.Items
-                    strSearchFolder = strFolder & System.IO.Path.DirectorySeparatorChar & objFolders.Name
+                For Each objItem In objChildFolder.Items
+                    strSearchFolder = strFolder & System.IO.Path.DirectorySeparatorChar & objChildFolder.Name
                     If Not System.IO.Directory.Exists(strSearchFolder) Then
                         System.IO.Directory.CreateDirectory(strSearchFolder)
                     End If
@@ -191,7 +188,7 @@ ErrH:
                 Next
             End If
 
-            objFolders = Nothing
+            objChildFolder = Nothing
         Next
 
     End Sub 'ReadSubFolders
@@ -451,14 +448,14 @@ ErrHandler:
     Public Sub CheckOS_PlattForm()
 
         Dim objSystem As Systeem
-        Dim lngMajor As Short
-        Dim lngMinor As Short
+        Dim intMajor As Short
+        Dim intMinor As Short
         Dim strPlatform As String = ""
 
         objSystem = New Systeem
 
         Try     'Windows Version checken
-            objSystem.WinVer(lngMajor, lngMinor, strPlatform)
+            objSystem.WinVer(intMajor, intMinor, strPlatform)
             PlatformType = strPlatform
         Catch ex As Exception
             ' Failures are shown, not rethrown. PlatformType then keeps its earlier value.
